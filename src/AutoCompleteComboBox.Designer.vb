@@ -1,0 +1,12 @@
+Partial Class AutoCompleteCombobox
+
+   Private Sub InitializeComponent()
+      Me.SuspendLayout()
+      '
+      'AutoCompleteCombobox
+      '
+      Me.MaxDropDownItems = 10
+      Me.ResumeLayout(False)
+
+   End Sub
+End Class
