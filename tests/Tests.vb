@@ -1,0 +1,44 @@
+Imports System.Windows.Forms
+Imports UserCtr
+Imports Xunit
+
+Public Class Tests
+   ' Raises KeyPress through the control's own key path, as a real key press does.
+   Private Class Box : Inherits AutoCompleteCombobox
+      Public Function Press(keys As String) As Boolean
+         Dim e As KeyPressEventArgs = Nothing
+         For Each key In keys
+            e = New KeyPressEventArgs(key)
+            MyBase.OnKeyPress(e)
+         Next
+         Return e.Handled
+      End Function
+   End Class
+
+   Private Function NewBox() As Box
+      Dim cb As New Box()
+      cb.Items.AddRange(New Object() {"Apple", "Apricot", "Banana"})
+      Dim f As New Form()
+      f.Controls.Add(cb)
+      f.Show()
+      Return cb
+   End Function
+
+   <Fact>
+   Public Sub LimitToListSwallowsKeyThatStartsNoItem()
+      Dim cb = NewBox()
+      Assert.True(cb.Press("x"))
+      Assert.Equal("", cb.Text)
+      cb.BlnLimit = False
+      Assert.False(cb.Press("x"))
+   End Sub
+
+   <Fact>
+   Public Sub AccColKeepsText()
+      Dim grid As New DataGridView()
+      grid.Columns.Add(New AccCol())
+      grid.Rows.Add("Apple")
+      Assert.IsType(Of DataGridViewTextBoxCell)(grid.Rows(0).Cells(0))
+      Assert.Equal("Apple", grid.Rows(0).Cells(0).Value)
+   End Sub
+End Class
