@@ -27,6 +27,7 @@ Public Class Tests
    <Fact>
    Public Sub LimitToListSwallowsKeyThatStartsNoItem()
       Dim cb = NewBox()
+      Assert.Equal(10, cb.MaxDropDownItems)
       Assert.True(cb.Press("x"))
       Assert.Equal("", cb.Text)
       cb.BlnLimit = False
