@@ -48,6 +48,8 @@ Public Class AutoCompleteCombobox : Inherits ComboBox
       If (index <> -1) Then
          cb.SelectedText = ""
          cb.SelectedIndex = index
+         ' Mono keeps the cut text when the index does not change, so put the item's text back.
+         cb.Text = cb.GetItemText(cb.Items(index))
          ' Highlight the completed tail so the next key overwrites it.
          cb.SelectionStart = prefix.Length
          cb.SelectionLength = cb.Text.Length

@@ -24,6 +24,19 @@ Public Class Tests
       Return cb
    End Function
 
+   Private Sub AssertShows(cb As ComboBox, text As String, start As Integer)
+      Assert.Equal(text, cb.Text)
+      Assert.Equal(start, cb.SelectionStart)
+      Assert.Equal(text.Length - start, cb.SelectionLength)
+   End Sub
+
+   <Fact>
+   Public Sub TypingCompletesToFirstMatchingItem()
+      Dim cb = NewBox()
+      Assert.True(cb.Press("apr"))
+      AssertShows(cb, "Apricot", 3)
+   End Sub
+
    <Fact>
    Public Sub LimitToListSwallowsKeyThatStartsNoItem()
       Dim cb = NewBox()
@@ -32,6 +45,15 @@ Public Class Tests
       Assert.Equal("", cb.Text)
       cb.BlnLimit = False
       Assert.False(cb.Press("x"))
+   End Sub
+
+   <Fact>
+   Public Sub BackspaceCompletesFromShorterPrefixOrClears()
+      Dim cb = NewBox()
+      Assert.True(cb.Press("ap" & ChrW(Keys.Back)))
+      AssertShows(cb, "Apple", 1)
+      Assert.False(cb.Press(ChrW(Keys.Back)))
+      Assert.Equal("", cb.Text)
    End Sub
 
    <Fact>
