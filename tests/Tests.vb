@@ -57,6 +57,17 @@ Public Class Tests
    End Sub
 
    <Fact>
+   Public Sub AutoCompleteServesAnyComboBox()
+      Dim plain As New ComboBox()
+      plain.Items.Add("Banana")
+      NewBox().Parent.Controls.Add(plain)
+      Dim e As New KeyPressEventArgs("b"c)
+      Call New AutoCompleteCombobox().AutoComplete(plain, e)
+      Assert.True(e.Handled)
+      AssertShows(plain, "Banana", 1)
+   End Sub
+
+   <Fact>
    Public Sub AccColKeepsText()
       Dim grid As New DataGridView()
       grid.Columns.Add(New AccCol())
