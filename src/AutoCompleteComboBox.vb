@@ -16,7 +16,7 @@ Public Class AutoCompleteCombobox : Inherits ComboBox
       End Set
    End Property
 
-   Private Sub OnKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Me.KeyPress
+   Private Sub AutoCompleteCombobox_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Me.KeyPress
       Call AutoComplete(Me, e, mblnLimittoList)
    End Sub
 
