@@ -43,8 +43,7 @@ Public Class AutoCompleteCombobox : Inherits ComboBox
             prefix = cb.Text.Substring(0, cb.SelectionStart) & e.KeyChar
          End If
       End If
-      Dim index As Integer = -1
-      index = cb.FindString(prefix)
+      Dim index As Integer = cb.FindString(prefix)
       If (index <> -1) Then
          cb.SelectedText = ""
          cb.SelectedIndex = index
